@@ -881,9 +881,9 @@ Nextloop:
         strHTTP = Microsoft.VisualBasic.Left(strHTTP, 7)
 
         If strURL = "www." Then
-            System.Diagnostics.Process.Start(txtURL.Text)
+            System.Diagnostics.Process.Start("xdg-open", txtURL.Text)
         ElseIf strHTTP = "http://" Then
-            System.Diagnostics.Process.Start(txtURL.Text)
+            System.Diagnostics.Process.Start("xdg-open", txtURL.Text)
         Else
             strMessage = "The data in this field does not start with WWW. or HTTP://"
             MessageBox.Show(strMessage, "SimplePWD", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)

@@ -19,8 +19,8 @@ Public Class frmTrial
 
         Dim BuyLicense As String
         BuyLicense = "http://www.license-store.example"
-        ' Passing a URL to Process.Start opens it in the default browser.
-        Process.Start(BuyLicense)
+        ' Mono's Process.Start does not hand a bare URL on, so xdg-open opens it in the default browser.
+        Process.Start("xdg-open", BuyLicense)
 
     End Sub
 

@@ -166,6 +166,14 @@ Module modMain
 
         If appInstance.PreviousInstanceRunning = True Then End
 
+        ' The splash stands while its timer counts about two seconds.
+        Dim splash As New frmSplash
+        splash.Show()
+        Do While intSplashTimer < 20
+            Application.DoEvents()
+        Loop
+        splash.Close()
+
         blnGeneratePassword = False
         blnChangePassword = False
         frm = New frmLogin
