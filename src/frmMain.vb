@@ -781,8 +781,11 @@ Nextloop:
     Private Sub mnuContextMaximize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuContextMaximize.Click
 
         ntfSystemInfo.Visible = False
-        Me.Show()
+        ' Restored before it shows, and given time to take effect: a window shown while still
+        ' minimized raises Resize, which would hide it again.
         Me.WindowState = FormWindowState.Normal
+        Call wait(300)
+        Me.Show()
     End Sub
 
     ''' <summary>
@@ -974,8 +977,9 @@ Nextloop:
 
         blnLockApp = False
         ntfSystemInfo.Visible = False
-        Me.Show()
         Me.WindowState = FormWindowState.Normal
+        Call wait(300)
+        Me.Show()
 
     End Sub
 

@@ -176,7 +176,6 @@ Module modMain
 
         blnGeneratePassword = False
         blnChangePassword = False
-        frm = New frmLogin
         frmNew = New frmNewUser
 
         If NoUsersExist() = True Then
@@ -193,6 +192,8 @@ Module modMain
             End If
         End If
 
+        ' Made only now, so its idle timeout does not run while a first-time user registers.
+        frm = New frmLogin
         If frm.ShowDialog() <> DialogResult.OK Then
             ' Ends the app if the user clicks the X button on the form
             frm.Close()

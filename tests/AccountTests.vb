@@ -38,4 +38,49 @@ Public Class AccountTests
         Assert.That(Messages, [Is].EqualTo({"This login is already being used."}))
         Assert.That(Rows(g_DataPath, "USER_INFO").Count, [Is].EqualTo(1))
     End Sub
+
+    <Test> Public Sub J3_LoginOpensAsThatUserAndReadsSettings()
+        Seed()
+        Dim l As frmLogin = Login("bob", "secret2")
+        Assert.That(l.DialogResult, [Is].EqualTo(DialogResult.OK))
+        Assert.That(strUserID, [Is].EqualTo("U2"))
+        Assert.That(Lusername, [Is].EqualTo("bob"))
+        Assert.That(blnShowPassword, [Is].False)
+    End Sub
+
+    <Test> Public Sub J3_LoginRefusalsAndCancel()
+        Seed()
+        Dim l As frmLogin = Login("alice", "secret2", OK)
+        Assert.That(Messages, [Is].EqualTo({"Invalid login and/or password!"}))
+        Assert.That(l.DialogResult, [Is].Not.EqualTo(DialogResult.OK))
+        l = Login("", "secret1", OK)
+        Assert.That(Messages, [Is].EqualTo({"Login cannot be empty!"}))
+        Run(Sub() l.btnCancel.PerformClick(), No)
+        Assert.That(Messages, [Is].EqualTo({"Do you wish to exit?"}))
+        Assert.That(l.DialogResult, [Is].EqualTo(DialogResult.None))
+    End Sub
+
+    ''' <summary>Fills frmChangePassword for the signed-in user and presses OK; returns its message.</summary>
+    Private Function ChangePassword(ByVal current As String, ByVal newPassword As String, ByVal confirm As String) As String
+        Dim c As frmChangePassword = Open(Of frmChangePassword)()
+        c.txtCurrentPassword.Text = current
+        c.txtNewPassword.Text = newPassword
+        c.txtConfirmPassword.Text = confirm
+        Run(Sub() c.btnOk.PerformClick(), OK)
+        Return Messages.Single()
+    End Function
+
+    <Test> Public Sub J14_ChangePasswordRefusalsThenOnlyNewPasswordLogsIn()
+        Seed()
+        Login("alice", "secret1")
+        Assert.That(ChangePassword("wrong", "new1", "new1"), [Is].EqualTo("Invalid password!"))
+        Assert.That(ChangePassword("secret1", "new1", "new2"), [Is].EqualTo("Passwords do not match!"))
+        Assert.That(ChangePassword("secret1", "", ""), [Is].EqualTo("Password cannot be blank!"))
+        Assert.That(ChangePassword("secret1", "new1", "new1"), [Is].EqualTo("Password succesfully changed!"))
+
+        Login("alice", "secret1", OK)
+        Assert.That(Messages, [Is].EqualTo({"Invalid login and/or password!"}))
+        Assert.That(Login("alice", "new1").DialogResult, [Is].EqualTo(DialogResult.OK))
+        Assert.That(Login("bob", "secret2").DialogResult, [Is].EqualTo(DialogResult.OK))
+    End Sub
 End Class
