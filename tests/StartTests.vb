@@ -28,6 +28,8 @@ Public Class StartTests
         Assert.That(Messages(0), Does.StartWith("It looks like this is the first time"))
         Assert.That(title, [Is].EqualTo("SimplePWD | Main (Trial)"))
         Assert.That(Rows(g_DataPath, "TYPES").Cast(Of DataRow).Count(Function(r) CStr(r("TYPE")) = "DELETE"), [Is].EqualTo(1))
+        Assert.That(Default_Types(), [Is].True, "the next start finds DELETE and adds none")
+        Assert.That(Rows(g_DataPath, "TYPES").Count, [Is].EqualTo(1))
         Assert.That(Rows(g_DataPath, "USER_INFO")(0)("LOGIN"), [Is].EqualTo(Text_Encrypt("alice")))
     End Sub
 End Class
