@@ -240,11 +240,7 @@ Public Class MainTests
         Assert.That(blnLockApp, [Is].True)
         Run(Sub() Handle(m, "ntfSystemInfo_DoubleClick"), Answer(Of frmLogin)(Sub(l) l.btnCancel.PerformClick()))
         Assert.That(m.Visible, [Is].False)
-        Run(Sub() Handle(m, "ntfSystemInfo_DoubleClick"), Answer(Of frmLogin)(Sub(l)
-                                                                                 l.txtLogin.Text = "alice"
-                                                                                 l.txtPassword.Text = "secret1"
-                                                                                 l.btnOk.PerformClick()
-                                                                             End Sub))
+        Run(Sub() Handle(m, "ntfSystemInfo_DoubleClick"), SignIn("alice", "secret1"))
         Assert.That(m.Visible, [Is].True)
         Assert.That(blnLockApp, [Is].False)
     End Sub

@@ -9,21 +9,15 @@ Public Class StartTests
                                                         n.txtConfirmPassword.Text = "secret1"
                                                         n.btnOk.PerformClick()
                                                     End Sub)
-        Dim login As Reply = Answer(Of frmLogin)(Sub(l)
-                                                    l.txtLogin.Text = "alice"
-                                                    l.txtPassword.Text = "secret1"
-                                                    l.btnOk.PerformClick()
-                                                End Sub)
         Dim trial As Reply = Answer(Of frmTrial)(Sub(t) t.ButtonContinueTrial.PerformClick())
         ' The main window is closed the way a confirmed exit lets it close, short of ending the process.
         Dim closeMain As Reply = Answer(Of frmMain)(Sub(m)
                                                        title = m.Text
-                                                       Field(m, "blnExitForm").SetValue(m, True)
-                                                       Field(m, "blnCloseApp").SetValue(m, True)
+                                                       LetClose(m)
                                                        m.Close()
                                                    End Sub)
 
-        Run(AddressOf modMain.Main, Answer(Of frmSplash)(Sub(s) Return), OK, newUser, OK, OK, login, trial, closeMain)
+        Run(AddressOf modMain.Main, Answer(Of frmSplash)(Sub(s) Return), OK, newUser, OK, OK, SignIn("alice", "secret1"), trial, closeMain)
 
         Assert.That(Messages(0), Does.StartWith("It looks like this is the first time"))
         Assert.That(title, [Is].EqualTo("SimplePWD | Main (Trial)"))

@@ -78,6 +78,21 @@ Public MustInherit Class UI
         Return l
     End Function
 
+    ''' <summary>Answers frmLogin by signing in with the given login and password.</summary>
+    Protected Shared Function SignIn(ByVal user As String, ByVal password As String) As Reply
+        Return Answer(Of frmLogin)(Sub(l)
+                                       l.txtLogin.Text = user
+                                       l.txtPassword.Text = password
+                                       l.btnOk.PerformClick()
+                                   End Sub)
+    End Function
+
+    ''' <summary>Sets the main window's flags as a confirmed exit does, so it closes without asking or ending the process.</summary>
+    Protected Shared Sub LetClose(ByVal main As Form)
+        Field(main, "blnExitForm").SetValue(main, True)
+        Field(main, "blnCloseApp").SetValue(main, True)
+    End Sub
+
     ''' <summary>Seeds the data, logs alice in and opens the main window past the trial notice, as Sub Main does.</summary>
     Protected Function OpenMain() As frmMain
         Seed()
@@ -98,10 +113,7 @@ Public MustInherit Class UI
         ' Disposing stops the forms' timers, such as the login timeout that would end the run; the
         ' main window is first let close as after a confirmed exit.
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If TypeOf f Is frmMain Then
-                Field(f, "blnExitForm").SetValue(f, True)
-                Field(f, "blnCloseApp").SetValue(f, True)
-            End If
+            If TypeOf f Is frmMain Then LetClose(f)
             f.Dispose()
         Next
         handled.Clear()
