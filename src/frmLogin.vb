@@ -83,6 +83,7 @@ Public Class frmLogin
 
         'show new user form
         If formChild.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+            formChild.Dispose()
         Else
             formChild.Close()
             formChild.Dispose()

@@ -190,6 +190,7 @@ Module modMain
                 frmNew.Dispose()
                 ExitApplication()
             End If
+            frmNew.Dispose()
         End If
 
         ' Made only now, so its idle timeout does not run while a first-time user registers.
