@@ -123,8 +123,13 @@ Public Class frmChangePassword
 
         ' Updates the databases
         dsUserInfo.Tables("USER_INFO").Rows(intRecord - 1).Item("SEC_PASSWORD") = Text_Encrypt(txtNewPassword.Text)
-        ' The whole data set is written back, replacing the file's contents.
-        dsUserInfo.WriteXml(g_DataPath)
+        ' The whole data set is written back, replacing the file's contents; a failed write
+        ' returns False.
+        Try
+            dsUserInfo.WriteXml(g_DataPath)
+        Catch ex As Exception
+            Return False
+        End Try
         dvUserInfo.Dispose()
 
         ' Retrieves the updated data set

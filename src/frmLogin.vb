@@ -127,8 +127,8 @@ Public Class frmLogin
         Dim dv_AppSettings As New DataView(dsAppSettings.Tables("APP_INFO"))
         dv_AppSettings.RowFilter = "USER_ID = '" & Replace(strUserID, "'", "''") & "'"
 
-        ' Each user needs an APP_INFO row; with none, index 0 throws.
-        If dv_AppSettings(0).Row("SHOWPWD") = 1 Then
+        ' A user with no APP_INFO row keeps passwords masked.
+        If dv_AppSettings.Count > 0 AndAlso dv_AppSettings(0).Row("SHOWPWD") = 1 Then
             blnShowPassword = True
         Else
             blnShowPassword = False

@@ -300,7 +300,8 @@ Nextloop:
             cboType.Items.Add("")
 
         Catch objException As Exception
-
+            ' Lets the filter handler react again after a failed load in email mode.
+            blnEmailFitler = False
         End Try
 
     End Sub
@@ -470,7 +471,7 @@ Nextloop:
             strID = GenerateID("DAT", "15")
 
             ' A new ID is drawn while Does_ID_Exist reports the current one as taken.
-            While Does_ID_Exist("USER_INFO", "USER_ID", strID, dsUserData)
+            While Does_ID_Exist("TYPES", "TYPE_ID", strID, dsUserData)
                 strID = GenerateID("DAT", "15")
             End While
 
@@ -555,6 +556,12 @@ Nextloop:
         strOriginal_Filter = cboType.Text
         strNew_Type_ID = FilterTypeID()
         intRecordCount = dvData.Count
+
+        ' A new title must not be one the user already has, as in Add.
+        If txtTitle.Text <> strTitle_BeforeChange AndAlso Does_TitleExist(Text_Encrypt(txtTitle.Text)) Then
+            MsgBox("Title already exists in the database!", MsgBoxStyle.Information, "SimplePWD")
+            Exit Sub
+        End If
 
         ' A match is required: with none, intRow_Position stays 0 and every row index below
         ' becomes -1.
@@ -678,7 +685,7 @@ Nextloop:
             'SOMETIMES THE ID EXISTS. IF THIS HAPPENS, THEN GENERATE ANOTHER
             strID = GenerateID("DAT", "15")
 
-            While Does_ID_Exist("USER_INFO", "USER_ID", strID, dsUserData)
+            While Does_ID_Exist("DATA", "DATA_ID", strID, dsUserData)
                 strID = GenerateID("DAT", "15")
             End While
 
@@ -885,7 +892,7 @@ Nextloop:
 
         If strURL = "www." Then
             System.Diagnostics.Process.Start("xdg-open", txtURL.Text)
-        ElseIf strHTTP = "http://" Then
+        ElseIf strHTTP = "http://" Or LCase(Microsoft.VisualBasic.Left(txtURL.Text, 8)) = "https://" Then
             System.Diagnostics.Process.Start("xdg-open", txtURL.Text)
         Else
             strMessage = "The data in this field does not start with WWW. or HTTP://"

@@ -9,8 +9,8 @@ Public Class frmNewUser
     Private Function Add_New_User_Info() As Boolean
         Try
             Dim xmlDatabase As New XmlDocument
-            ' The reader holds g_DataPath open until it is closed below, before the document is
-            ' saved back to the same path.
+            ' The reader holds g_DataPath open until it is closed below, even when loading fails,
+            ' before the document is saved back to the same path.
             Dim xtr As New XmlTextReader(g_DataPath)
             Dim UID_DAT As String = GenerateID("DAT", "15")
 
@@ -26,13 +26,15 @@ Public Class frmNewUser
                 Loop
             End If
 
-            'Move to the FIRST Node within XML file.
-            xtr.Read()
+            Try
+                'Move to the FIRST Node within XML file.
+                xtr.Read()
 
-            'Load Document into Object
-            xmlDatabase.Load(xtr)
-
-            xtr.Close()
+                'Load Document into Object
+                xmlDatabase.Load(xtr)
+            Finally
+                xtr.Close()
+            End Try
 
             Dim xmlRecord As String = "<USER_INFO>" & _
                                       "<USER_ID>" & UID_DAT & "</USER_ID>" & _
@@ -120,11 +122,14 @@ Public Class frmNewUser
             Dim xmlDatabase As New XmlDocument
             Dim xtr As New XmlTextReader(g_SettingsPath)
 
-            'Move to the FIRST Node within XML file.
-            xtr.Read()
-            'Load Document into Object
-            xmlDatabase.Load(xtr)
-            xtr.Close()
+            Try
+                'Move to the FIRST Node within XML file.
+                xtr.Read()
+                'Load Document into Object
+                xmlDatabase.Load(xtr)
+            Finally
+                xtr.Close()
+            End Try
 
             'Set up the strings for the insert statement
             strXMLStringVal = "<APP_INFO>" & _

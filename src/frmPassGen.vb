@@ -6,7 +6,7 @@ Public Class frmPassGen
     Public Const LCAZ$ = "abcdefghijklmnopqrstuvwxyz"
     Public Const S09$ = "0123456789"
     Public Const NPC$ = ""
-    Public Const OPC$ = ChrW(32) & ChrW(33) & ChrW(34) & ChrW(35) & ChrW(36) & ChrW(37) & ChrW(38) & ChrW(39) & ChrW(40) & ChrW(41) & ChrW(42) & ChrW(43) & ChrW(44) & ChrW(45) & ChrW(46) & ChrW(47) & ChrW(58) & ChrW(59) & ChrW(60) & ChrW(61) & ChrW(62) & ChrW(63) & ChrW(64) & ChrW(91) & ChrW(92) & ChrW(93) & ChrW(94) & ChrW(95) & ChrW(96) & ChrW(123) & ChrW(124) & ChrW(125) & ChrW(126) & ChrW(127) & ChrW(&H20AC) & ChrW(129) & ChrW(&H201A) & ChrW(&H192) & ChrW(&H201E) & ChrW(&H2026) & ChrW(&H2020) & ChrW(&H2021) & ChrW(&H2C6) & ChrW(&H2030) & ChrW(&H160) & ChrW(&H2039) & ChrW(&H152) & ChrW(141) & ChrW(&H17D) & ChrW(143) & ChrW(144) & ChrW(&H2018) & ChrW(&H2019) & ChrW(34) & ChrW(&H2022) & ChrW(&H2013) & ChrW(&H2014) & ChrW(&H2DC) & ChrW(&H2122) & ChrW(&H161) & ChrW(&H203A) & ChrW(&H153) & ChrW(157) & ChrW(&H17E) & ChrW(&H178) & ChrW(160) & ChrW(161) & ChrW(162) & ChrW(163) & ChrW(164) & ChrW(165) & ChrW(166) & ChrW(167) & ChrW(168) & ChrW(169) & ChrW(170) & ChrW(171) & ChrW(172) & ChrW(173) & ChrW(174) & ChrW(175) & ChrW(176) & ChrW(177) & ChrW(178) & ChrW(179) & ChrW(180) & ChrW(181) & ChrW(182) & ChrW(183) & ChrW(184) & ChrW(185) & ChrW(186) & ChrW(187) & ChrW(188) & ChrW(189) & ChrW(190) & ChrW(191) & ChrW(192) & ChrW(193) & ChrW(194) & ChrW(195) & ChrW(196) & ChrW(197) & ChrW(198) & ChrW(199) & ChrW(200) & ChrW(201) & ChrW(202) & ChrW(203) & ChrW(204) & ChrW(205) & ChrW(206) & ChrW(207) & ChrW(208) & ChrW(209) & ChrW(210) & ChrW(211) & ChrW(212) & ChrW(213) & ChrW(214) & ChrW(215) & ChrW(216) & ChrW(217) & ChrW(218) & ChrW(219) & ChrW(220) & ChrW(221) & ChrW(222) & ChrW(223) & ChrW(224) & ChrW(225) & ChrW(226) & ChrW(227) & ChrW(228) & ChrW(229) & ChrW(230) & ChrW(231) & ChrW(232) & ChrW(233) & ChrW(234) & ChrW(235) & ChrW(236) & ChrW(237) & ChrW(238) & ChrW(239) & ChrW(240) & ChrW(241) & ChrW(242) & ChrW(243) & ChrW(244) & ChrW(245) & ChrW(246) & ChrW(247) & ChrW(248) & ChrW(249) & ChrW(250) & ChrW(251) & ChrW(252) & ChrW(253) & ChrW(254) & ChrW(255)
+    Public Const OPC$ = ChrW(32) & ChrW(33) & ChrW(34) & ChrW(35) & ChrW(36) & ChrW(37) & ChrW(38) & ChrW(39) & ChrW(40) & ChrW(41) & ChrW(42) & ChrW(43) & ChrW(44) & ChrW(45) & ChrW(46) & ChrW(47) & ChrW(58) & ChrW(59) & ChrW(60) & ChrW(61) & ChrW(62) & ChrW(63) & ChrW(64) & ChrW(91) & ChrW(92) & ChrW(93) & ChrW(94) & ChrW(95) & ChrW(96) & ChrW(123) & ChrW(124) & ChrW(125) & ChrW(126) & ChrW(&H20AC) & ChrW(&H201A) & ChrW(&H192) & ChrW(&H201E) & ChrW(&H2026) & ChrW(&H2020) & ChrW(&H2021) & ChrW(&H2C6) & ChrW(&H2030) & ChrW(&H160) & ChrW(&H2039) & ChrW(&H152) & ChrW(&H17D) & ChrW(&H2018) & ChrW(&H2019) & ChrW(&H2022) & ChrW(&H2013) & ChrW(&H2014) & ChrW(&H2DC) & ChrW(&H2122) & ChrW(&H161) & ChrW(&H203A) & ChrW(&H153) & ChrW(&H17E) & ChrW(&H178) & ChrW(161) & ChrW(162) & ChrW(163) & ChrW(164) & ChrW(165) & ChrW(166) & ChrW(167) & ChrW(168) & ChrW(169) & ChrW(170) & ChrW(171) & ChrW(172) & ChrW(174) & ChrW(175) & ChrW(176) & ChrW(177) & ChrW(178) & ChrW(179) & ChrW(180) & ChrW(181) & ChrW(182) & ChrW(183) & ChrW(184) & ChrW(185) & ChrW(186) & ChrW(187) & ChrW(188) & ChrW(189) & ChrW(190) & ChrW(191) & ChrW(192) & ChrW(193) & ChrW(194) & ChrW(195) & ChrW(196) & ChrW(197) & ChrW(198) & ChrW(199) & ChrW(200) & ChrW(201) & ChrW(202) & ChrW(203) & ChrW(204) & ChrW(205) & ChrW(206) & ChrW(207) & ChrW(208) & ChrW(209) & ChrW(210) & ChrW(211) & ChrW(212) & ChrW(213) & ChrW(214) & ChrW(215) & ChrW(216) & ChrW(217) & ChrW(218) & ChrW(219) & ChrW(220) & ChrW(221) & ChrW(222) & ChrW(223) & ChrW(224) & ChrW(225) & ChrW(226) & ChrW(227) & ChrW(228) & ChrW(229) & ChrW(230) & ChrW(231) & ChrW(232) & ChrW(233) & ChrW(234) & ChrW(235) & ChrW(236) & ChrW(237) & ChrW(238) & ChrW(239) & ChrW(240) & ChrW(241) & ChrW(242) & ChrW(243) & ChrW(244) & ChrW(245) & ChrW(246) & ChrW(247) & ChrW(248) & ChrW(249) & ChrW(250) & ChrW(251) & ChrW(252) & ChrW(253) & ChrW(254) & ChrW(255)
 
     Private Sub LoadDataSet_AppSettings()
 
@@ -120,6 +120,8 @@ Public Class frmPassGen
 
         ' Do Load
         OpenSettings()
+        ' Checking the box in code raises no Click, so the custom text box is unlocked here.
+        txtCustom.ReadOnly = Not chkCustom.Checked
 
         ' Generate initial password
         blnGeneratePassword = True
@@ -146,6 +148,8 @@ Public Class frmPassGen
 
         Dim dvAppSettings As New DataView(dsAppSettings.Tables("APP_INFO"))
         dvAppSettings.RowFilter = "USER_ID = '" & Replace(strUserID, "'", "''") & "'"
+        ' Without a row for this user the designer's defaults stay.
+        If dvAppSettings.Count = 0 Then Return Nothing
 
         numLen.Value = dvAppSettings(0).Row.Item("PWDLEN")
         If dvAppSettings(0).Row.Item("UCAZ") = 1 Then chkUCAZ.Checked = True Else chkUCAZ.Checked = False
@@ -163,7 +167,8 @@ Public Class frmPassGen
 
         Cursor.Current = Cursors.WaitCursor
         wait(50)
-        Clipboard.SetText(txtPassword.Text)
+        ' SetText refuses an empty string, so an empty password box copies nothing.
+        If txtPassword.Text <> "" Then Clipboard.SetText(txtPassword.Text)
         Cursor.Current = Cursors.Default
 
     End Sub

@@ -51,7 +51,7 @@ Public Class frmPreferences
         ' find ROW of the current logged in USER
         Do While intRowCount <> 0
             ' Scans from the last row back, so with duplicate USER_ID rows the last one is
-            ' updated. If no row matches, intUserRowCount stays 0 and Rows(-1) below throws.
+            ' updated. If no row matches, a row for this user is added below.
             loggedInUserID = CStr(dsAppSettings.Tables("APP_INFO").Rows(intRowCount - 1)("USER_ID"))
             If loggedInUserID = strUserID Then
                 intUserRowCount = intRowCount
@@ -59,6 +59,11 @@ Public Class frmPreferences
             End If
             intRowCount -= 1
         Loop
+        If intUserRowCount = 0 Then
+            dsAppSettings.Tables("APP_INFO").Rows.Add(dsAppSettings.Tables("APP_INFO").NewRow())
+            intUserRowCount = dsAppSettings.Tables("APP_INFO").Rows.Count
+            dsAppSettings.Tables("APP_INFO").Rows(intUserRowCount - 1)("USER_ID") = strUserID
+        End If
 
         ' Stores the CheckState as an integer: Unchecked 0, Checked 1, Indeterminate 2.
         ' OpenSettings treats only 1 as checked.

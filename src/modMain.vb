@@ -145,7 +145,7 @@ Module modMain
 
         Do
             VBMath.Randomize()
-            intPos = Int((45 - 1 + 1) * Rnd() + 1)
+            intPos = Int(Len(abc) * Rnd() + 1)
             vLetter = vDataSeed & Mid(abc, intPos, 1)
             vDataSeed = vLetter & Int((28 - 6 + 1) * Rnd() + 6)
             i = i + 1
@@ -280,11 +280,14 @@ Module modMain
             rkApp.SetValue(strAppTitle, strAppTitle & "")
         Catch ex As NullReferenceException
             rkApp = Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
+            Dim rkSoftware As RegistryKey = rkApp
             rkApp = rkApp.CreateSubKey("LORRIFEN")
+            rkSoftware.Close()
             rkApp.SetValue(strAppTitle, strAppTitle & "")
         End Try
 
         strKVAL = rkApp.GetValue("KVAL", "1235678")
+        rkApp.Close()
     End Sub
 
     Public Sub SetSettings()

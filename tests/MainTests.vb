@@ -13,6 +13,14 @@ Public Class MainTests
         Loop
     End Sub
 
+    ''' <summary>Changes the settings file's APP_INFO table outside the program.</summary>
+    Private Shared Sub EditSettings(ByVal edit As Action(Of DataTable))
+        Dim ds As New DataSet
+        ds.ReadXml(g_SettingsPath)
+        edit(ds.Tables("APP_INFO"))
+        ds.WriteXml(g_SettingsPath)
+    End Sub
+
     Private Shared Function Entry(ByVal title As String) As DataRow
         Return Rows(g_DataPath, "DATA").Cast(Of DataRow)().Single(Function(r) CStr(r("TITLE")) = Text_Encrypt(title))
     End Function
@@ -128,6 +136,15 @@ Public Class MainTests
         Run(Sub() m.btnUpdate.PerformClick(), Yes, OK)
         Assert.That(Entry("Bank")("SEC_PASSWORD"), [Is].EqualTo(Text_Encrypt("pw-bank-2")))
         Assert.That(CDate(Entry("Bank")("PWD_AGE")), [Is].EqualTo(Date.Today))
+
+        ' Renaming to a title the user already has is refused.
+        m.lstTitles.SelectedItem = "Bank"
+        Handle(m, "lstTitles_DoubleClick")
+        m.txtTitle.Text = "Mail"
+        Run(Sub() m.btnUpdate.PerformClick(), Yes, OK)
+        Assert.That(Messages, [Is].EqualTo({"Are you sure you want to update this entry?", "Title already exists in the database!"}))
+        Assert.That(Entry("Bank")("SEC_PASSWORD"), [Is].EqualTo(Text_Encrypt("pw-bank-2")))
+        Assert.That(Entry("Mail")("SEC_PASSWORD"), [Is].EqualTo(Text_Encrypt("pw-mail")))
     End Sub
 
     <Test> Public Sub J10_AddCategoryNeedsLicense()
@@ -171,6 +188,18 @@ Public Class MainTests
         g.chkCustom.Checked = False
         Run(Sub() g.cmdGenerate.PerformClick(), OK)
         Assert.That(Messages, [Is].EqualTo({"You must select which characters you would like to include."}))
+
+        ' Saved with no set chosen, the generator opens with an empty box, which Copy leaves alone.
+        EditSettings(Sub(t)
+                         For Each column As String In {"UCAZ", "LCAZ", "NUM"}
+                             t.Rows(0)(column) = "0"
+                         Next
+                     End Sub)
+        Run(Sub() g = Open(Of frmPassGen)(), OK)
+        Assert.That(Messages, [Is].EqualTo({"You must select which characters you would like to include."}))
+        Clipboard.SetText("before")
+        g.ButtonCopy.PerformClick()
+        Assert.That(Clipboard.GetText(), [Is].EqualTo("before"))
     End Sub
 
     <Test> Public Sub J12_MaskPasswordsToggles()
@@ -204,18 +233,36 @@ Public Class MainTests
         Assert.That(blnShowPassword, [Is].True)
     End Sub
 
+    <Test> Public Sub J13_UserMissingFromSettingsFileSignsInGeneratesAndSaves()
+        Seed()
+        EditSettings(Sub(t) t.Rows(1).Delete())
+        Assert.That(Login("bob", "secret2").DialogResult, [Is].EqualTo(DialogResult.OK))
+        Assert.That(Open(Of frmPassGen)().txtPassword.Text, Does.Match("^[A-Za-z0-9]{10}$"))
+        Dim p As frmPreferences = Open(Of frmPreferences)()
+        p.chkShowPassword.Checked = True
+        Run(Sub() p.btnSave.PerformClick(), Yes, OK)
+        Assert.That(Messages, [Is].EqualTo({"Are you sure you wish to save these changes?", "Settings have been Saved."}))
+        Dim settings As DataRowCollection = Rows(g_SettingsPath, "APP_INFO")
+        Assert.That({settings(1)("USER_ID"), settings(1)("SHOWPWD"), settings(1)("PWDLEN")}, [Is].EqualTo({"U2", "1", "10"}))
+        Assert.That(settings(0)("USER_ID"), [Is].EqualTo("U1"))
+    End Sub
+
     <Test> Public Sub J16_HelpShowsMessage()
         Dim m As frmMain = OpenMain()
         Run(Sub() m.mnuHelp.PerformClick(), OK)
         Assert.That(Messages.Single(), Does.StartWith("SimplePWD was designed with simplicity in mind."))
     End Sub
 
-    <Test> Public Sub J17_UrlLinkOpensOnlyWwwOrHttp()
+    <Test> Public Sub J17_UrlLinkOpensOnlyWwwHttpOrHttps()
         Dim m As frmMain = OpenMain()
         Dim log As String = UseBrowserStandIn()
         m.txtURL.Text = "www.example.org"
         Handle(m, "LinkLabel1_LinkClicked")
         Assert.That(BrowserAddress(log), [Is].EqualTo("www.example.org"))
+        IO.File.Delete(log)
+        m.txtURL.Text = "https://example.org"
+        Run(Sub() Handle(m, "LinkLabel1_LinkClicked"))
+        Assert.That(BrowserAddress(log), [Is].EqualTo("https://example.org"))
 
         m.txtURL.Text = "ftp.example.org"
         Run(Sub() Handle(m, "LinkLabel1_LinkClicked"), OK)
