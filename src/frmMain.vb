@@ -518,8 +518,7 @@ Nextloop:
         Dim intResults As Integer
         intResults = MsgBox("Are you sure you want to update this entry?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "SimplePWD")
 
-        ' 7 is MsgBoxResult.No.
-        If intResults = 7 Then
+        If intResults = MsgBoxResult.No Then
             Exit Sub
         End If
 
