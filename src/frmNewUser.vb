@@ -78,8 +78,7 @@ Public Class frmNewUser
         ' Compares encrypted values, so a match needs Text_Encrypt to give the same output for the
         ' same login. Single quotes are doubled to keep the filter's string literal intact.
         dvLogin.RowFilter = "login = '" & Replace(Text_Encrypt(txtLogin.Text), "'", "''") & "'"
-        Dim i As Integer = dvLogin.Count
-        If i > 0 Then
+        If dvLogin.Count > 0 Then
             DoesUserIDExist = True
         Else
             DoesUserIDExist = False

@@ -79,7 +79,7 @@ Public Class frmPreferences
 
         ' An unchecked custom set is saved with an empty CUSC.
         If Not chkCustom.Checked Then txtCustom.Text = ""
-        dsAppSettings.Tables("APP_INFO").Rows(intUserRowCount - 1)("CUSC") = Trim(CStr(txtCustom.Text))
+        dsAppSettings.Tables("APP_INFO").Rows(intUserRowCount - 1)("CUSC") = Trim(txtCustom.Text)
         dsAppSettings.WriteXml(g_SettingsPath)
 
         dv.Dispose()
@@ -99,8 +99,8 @@ Public Class frmPreferences
 
         ' dv(0) needs a matching row, and values outside the controls' ranges (6 to 23, 10 to 180)
         ' throw. The empty Catch in Load swallows both, so the designer defaults stay.
-        numDefaultPasswordLength.Value = CDec(CStr(dv(0).Row("PWDLEN")))
-        numPasswordAge.Value = CDec(CStr(dv(0).Row("PWDAGE")))
+        numDefaultPasswordLength.Value = CDec(dv(0).Row("PWDLEN"))
+        numPasswordAge.Value = CDec(dv(0).Row("PWDAGE"))
         If dv(0).Row("SHOWPWD") = 1 Then
             chkShowPassword.Checked = True
         Else

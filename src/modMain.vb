@@ -39,7 +39,7 @@ Module modMain
     Public Sub LoadDataSet()
         Try
             dsUsers.Clear()
-            dsUsers.Merge((FillDataSet))
+            dsUsers.Merge(FillDataSet)
         Catch ex As Exception
             If blnFileNotFound = True Then End
 
@@ -75,23 +75,16 @@ Module modMain
         ' DESCRIPTION: Encrypts string passed to it using 3DES encryption
         ' RETURNS: Encrypted string
         Dim SharedCrypto As New CryptoUtil
-        Dim Enp As String
 
-        Enp = SharedCrypto.EncryptTripleDES(plaintext)
-        SharedCrypto = Nothing
-        Return Enp
+        Return SharedCrypto.EncryptTripleDES(plaintext)
     End Function
 
     Public Function Text_Decrypt(ByVal ciphertext) As String
         ' DESCRIPTION: Decrypts string passed to it using 3DES encryption
         ' RETURNS: Decrypted string
         Dim SharedCrypto As New CryptoUtil
-        Dim DEnp As String
 
-        DEnp = SharedCrypto.DecryptTripleDES(ciphertext)
-        SharedCrypto = Nothing
-
-        Return DEnp
+        Return SharedCrypto.DecryptTripleDES(ciphertext)
     End Function
 
     Public Function Trim_TextBoxes(ByVal frm As Form)
@@ -139,8 +132,8 @@ Module modMain
         ' NOTES: Combines the seed with random letters and numbers
         ' RETURNS: New unique ID
 
-        Dim intPos As Single
-        Dim i As Single = 0
+        Dim intPos As Integer
+        Dim i As Integer = 0
         Dim vLetter As String
 
         Do
