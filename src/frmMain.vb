@@ -4,7 +4,7 @@ Public Class frmMain
     Dim blnCloseApp As Boolean
     Dim blnExitForm As Boolean
 
-    Dim blnEmailFitler As Boolean
+    Dim blnEmailFilter As Boolean
     Dim blnFilterByEmail As Boolean
 
     Dim strTitle_BeforeChange As String
@@ -104,9 +104,9 @@ Public Class frmMain
 
     Private Sub mnuFilterByEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilterByEmail.Click
 
-        ' blnEmailFitler stays True until Load_DropDownLists finishes, muting the filter handler
+        ' blnEmailFilter stays True until Load_DropDownLists finishes, muting the filter handler
         ' while it selects items.
-        blnEmailFitler = True
+        blnEmailFilter = True
         mnuFilterByRecordType.Checked = False
         mnuFilterByEmail.Checked = True
         blnFilterByEmail = True
@@ -141,7 +141,7 @@ Public Class frmMain
 
     Private Sub mnuFilterByRecordType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilterByRecordType.Click
 
-        blnEmailFitler = False
+        blnEmailFilter = False
         mnuFilterByEmail.Checked = False
         mnuFilterByRecordType.Checked = True
         blnFilterByEmail = False
@@ -255,7 +255,7 @@ Public Class frmMain
                     If intCount > 0 Then cboFilters.SelectedIndex = (intCount - 1)
 
                     ' Each item's text is read by selecting it, which raises SelectedIndexChanged;
-                    ' blnEmailFitler keeps that handler from reloading the list meanwhile. The
+                    ' blnEmailFilter keeps that handler from reloading the list meanwhile. The
                     ' last pass uses index -1 and clears the selection.
                     For i As Integer = cboFilters.Items.Count To 0 Step -1
                         cboFilters.SelectedIndex = i - 1
@@ -278,7 +278,7 @@ Nextloop:
 
             ' Turning the flag off again lets cboFilters_SelectedIndexChanged react to user
             ' choices.
-            blnEmailFitler = False
+            blnEmailFilter = False
 
             dvTypes.Dispose()
 
@@ -301,7 +301,7 @@ Nextloop:
 
         Catch objException As Exception
             ' Lets the filter handler react again after a failed load in email mode.
-            blnEmailFitler = False
+            blnEmailFilter = False
         End Try
 
     End Sub
@@ -421,11 +421,11 @@ Nextloop:
 
     Private Function Exit_frmMain()
 
-        Dim strAnswer As Byte
+        Dim bytAnswer As Byte
         ' MsgBox returns a small integer, so it fits in a Byte.
-        strAnswer = MsgBox("Are you sure you want to exit?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Exit Application?")
+        bytAnswer = MsgBox("Are you sure you want to exit?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Exit Application?")
 
-        If strAnswer = MsgBoxResult.Yes Then
+        If bytAnswer = MsgBoxResult.Yes Then
             ' Both flags are set before Application.Exit so the Closing handler lets the close
             ' through without asking again.
             blnCloseApp = True
@@ -478,30 +478,30 @@ Nextloop:
             drMain(0) = strID
             drMain(1) = strFilter
 
-            Dim strSQL As String
+            Dim strXML As String
 
-            Dim objXMLToMatchSchema As New Xml.XmlDocument
-            Dim objTextReader1 As New Xml.XmlTextReader(g_DataPath)
+            Dim objXMLDoc As New Xml.XmlDocument
+            Dim objXMLTextRdr As New Xml.XmlTextReader(g_DataPath)
             ' With no resolver, the reader fetches no external DTDs or entities while loading the
             ' data file.
-            objTextReader1.XmlResolver = Nothing
+            objXMLTextRdr.XmlResolver = Nothing
 
-            objTextReader1.Read()
-            objXMLToMatchSchema.Load(objTextReader1)
-            objTextReader1.Close()
+            objXMLTextRdr.Read()
+            objXMLDoc.Load(objXMLTextRdr)
+            objXMLTextRdr.Close()
 
             ' Only the user-typed name is escaped; the ID comes from GenerateID.
-            strSQL = "<TYPES><TYPE_ID>" & drMain(0).ToString & "</TYPE_ID>" _
+            strXML = "<TYPES><TYPE_ID>" & drMain(0).ToString & "</TYPE_ID>" _
                           & "<TYPE>" & System.Security.SecurityElement.Escape(drMain(1).ToString) & "</TYPE>" _
                           & "</TYPES>"
 
             Dim docXMLFragment As Xml.XmlDocumentFragment
-            docXMLFragment = objXMLToMatchSchema.CreateDocumentFragment()
-            docXMLFragment.InnerXml = strSQL
+            docXMLFragment = objXMLDoc.CreateDocumentFragment()
+            docXMLFragment.InnerXml = strXML
             ' The fragment is appended under the root, beside the other TYPES records, so the next
             ' DataSet load reads it as a TYPES row.
-            objXMLToMatchSchema.DocumentElement.AppendChild(docXMLFragment)
-            objXMLToMatchSchema.Save(g_DataPath)
+            objXMLDoc.DocumentElement.AppendChild(docXMLFragment)
+            objXMLDoc.Save(g_DataPath)
 
             Call LoadDataSet()
 
@@ -659,7 +659,7 @@ Nextloop:
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
 
-        Dim strSQL As String
+        Dim strXML As String
 
         Call Trim_TextBoxes(Me)
 
@@ -719,7 +719,7 @@ Nextloop:
 
             ' Encrypted values, IDs and strUserID go into the fragment unescaped, so they must
             ' hold no '<' or '&' for InnerXml to parse.
-            strSQL = "<DATA>" _
+            strXML = "<DATA>" _
                           & "<DATA_ID>" & strID & "</DATA_ID>" _
                           & "<TITLE>" & strTitle _
                           & "</TITLE><USER_ID>" & strUserID _
@@ -735,7 +735,7 @@ Nextloop:
 
             Dim docXMLFragment As System.Xml.XmlDocumentFragment
             docXMLFragment = objXMLDoc.CreateDocumentFragment()
-            docXMLFragment.InnerXml = strSQL
+            docXMLFragment.InnerXml = strXML
             objXMLDoc.DocumentElement.AppendChild(docXMLFragment)
             objXMLDoc.Save(g_DataPath)
 
@@ -905,7 +905,7 @@ Nextloop:
         Dim strTypeID As String
 
         'PREVENT AN ERROR WHEN My Code Adds to the CBO
-        If blnEmailFitler = True Then
+        If blnEmailFilter = True Then
             Exit Sub
         End If
 
