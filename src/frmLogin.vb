@@ -112,7 +112,7 @@ Public Class frmLogin
         Try
             appDataSet.ReadXml(g_SettingsPath)
         Catch Ex As Exception
-            Throw (Ex)
+            Throw Ex
         Finally
             appDataSet.EnforceConstraints = True
         End Try
