@@ -15,7 +15,6 @@ Public Class frmLogin
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         'exit
 
-        ' did unit pass key hide wahen fail
         If blnLockApp Then
             ' When locked, cancel skips the exit prompt and only removes this form.
             Me.Hide()
