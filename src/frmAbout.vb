@@ -17,5 +17,6 @@ Public Class frmAbout
         If frmReg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.Close()
         End If
+        frmReg.Dispose()
     End Sub
 End Class

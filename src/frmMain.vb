@@ -978,6 +978,7 @@ Nextloop:
                 objFrmLogin.Dispose()
                 Exit Sub
             End If
+            objFrmLogin.Dispose()
 
         End If
 

@@ -41,6 +41,7 @@ Public Class frmTrial
                 'user never entered:  take no action so that he can continue with what he is doing.
             End If
         End If
+        frmReg.Dispose()
     End Sub
 
 

@@ -194,6 +194,7 @@ Module modMain
             frm.Dispose()
             ExitApplication()
         End If
+        frm.Dispose()
 
         ' set mainloaded = true after a user logs in to prevent form disposal errors when main form is not loaded (eg. Splash screen)
         blnMainLoaded = True

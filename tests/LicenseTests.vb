@@ -6,8 +6,14 @@ Public Class LicenseTests
         Dim t As frmTrial = Open(Of frmTrial)()
         t.ButtonBuyLicense.PerformClick()
         Assert.That(BrowserAddress(log), [Is].EqualTo("http://www.license-store.example"))
-        Run(Sub() t.ButtonEnterLicense.PerformClick(), Answer(Of frmReg)(Sub(r) r.btnCancel.PerformClick()))
+        Dim reg As frmReg = Nothing
+        Run(Sub() t.ButtonEnterLicense.PerformClick(), Answer(Of frmReg)(Sub(r)
+                                                                             reg = r
+                                                                             r.btnCancel.PerformClick()
+                                                                         End Sub))
         Assert.That(t.Visible, [Is].True)
+        ' A used dialog left undisposed is finalized later, which Mono's Form fails at.
+        Assert.That(reg.IsDisposed, [Is].True)
         t.ButtonContinueTrial.PerformClick()
         Assert.That(t.IsDisposed OrElse Not t.Visible, [Is].True)
     End Sub
@@ -26,13 +32,19 @@ Public Class LicenseTests
 
     <Test> Public Sub J15_AboutShowsTitleVersionAndLicenceHolder()
         Dim texts As String() = Nothing
+        Dim reg As frmReg = Nothing
         Dim m As frmMain = OpenMain()
         Run(Sub() m.mnuAbout.PerformClick(), Answer(Of frmAbout)(Sub(a)
                                                                      texts = {a.lblAppTitle.Text, a.lbVersion.Text, a.lblRegisteredTo.Text}
                                                                      Assert.That(a.ButtonEnterLicense.Visible, [Is].True)
+                                                                     a.ButtonEnterLicense.PerformClick()
                                                                      a.btnOk.PerformClick()
-                                                                 End Sub))
+                                                                 End Sub), Answer(Of frmReg)(Sub(r)
+                                                                                                 reg = r
+                                                                                                 r.btnCancel.PerformClick()
+                                                                                             End Sub))
         Assert.That(texts, [Is].EqualTo({"SimplePWD", "Version:  2.1.1.1", "Registered to:  Unlicensed"}))
+        Assert.That(reg.IsDisposed, [Is].True)
         Assert.That(m.Text, [Is].EqualTo("SimplePWD | Main (Trial)"))
     End Sub
 End Class

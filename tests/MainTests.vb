@@ -287,8 +287,13 @@ Public Class MainTests
         Assert.That(blnLockApp, [Is].True)
         Run(Sub() Handle(m, "ntfSystemInfo_DoubleClick"), Answer(Of frmLogin)(Sub(l) l.btnCancel.PerformClick()))
         Assert.That(m.Visible, [Is].False)
-        Run(Sub() Handle(m, "ntfSystemInfo_DoubleClick"), SignIn("alice", "secret1"))
+        Dim lockLogin As frmLogin = Nothing
+        Run(Sub() Handle(m, "ntfSystemInfo_DoubleClick"), Answer(Of frmLogin)(Sub(l)
+                                                                                  lockLogin = l
+                                                                                  SignIn("alice", "secret1").Act(l)
+                                                                              End Sub))
         Assert.That(m.Visible, [Is].True)
+        Assert.That(lockLogin.IsDisposed, [Is].True)
         Assert.That(blnLockApp, [Is].False)
     End Sub
 

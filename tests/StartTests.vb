@@ -4,6 +4,7 @@ Public Class StartTests
     <Test> Public Sub J1_FirstStartCreatesUserLogsInAndOpensMainWindow()
         Dim title As String = Nothing
         Dim registered As New List(Of frmNewUser)
+        Dim signedIn As frmLogin = Nothing
         Dim register As Func(Of String, Reply) = Function(name) Answer(Of frmNewUser)(Sub(n)
                                                                                          registered.Add(n)
                                                                                          n.txtLogin.Text = name
@@ -13,6 +14,7 @@ Public Class StartTests
                                                                                      End Sub)
         ' At the login window, New User registers bob before alice signs in.
         Dim login As Reply = Answer(Of frmLogin)(Sub(l)
+                                                      signedIn = l
                                                       l.btnNewUser.PerformClick()
                                                       SignIn("alice", "secret1").Act(l)
                                                   End Sub)
@@ -35,6 +37,7 @@ Public Class StartTests
         Assert.That(Rows(g_DataPath, "USER_INFO")(1)("LOGIN"), [Is].EqualTo(Text_Encrypt("bob")))
         ' A used dialog left undisposed is finalized at the program's end, which Mono's Form fails at.
         Assert.That(registered.Select(Function(n) n.IsDisposed).ToArray(), [Is].EqualTo({True, True}))
+        Assert.That(signedIn.IsDisposed, [Is].True)
     End Sub
 
     <Test> Public Sub J1_SecondCopyEndsAtOnce()
