@@ -193,6 +193,8 @@ Public Class frmLogin
 #End Region
 
     Private Sub frmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        ' Under Mono a Cancel button closes the dialog before its Click runs, so No could not keep
+        ' the window open; the Click sets the result itself. The lock's login still closes on Cancel.
+        If Not blnLockApp Then btnCancel.DialogResult = DialogResult.None
     End Sub
 End Class

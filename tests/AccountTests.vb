@@ -55,9 +55,22 @@ Public Class AccountTests
         Assert.That(l.DialogResult, [Is].Not.EqualTo(DialogResult.OK))
         l = Login("", "secret1", OK)
         Assert.That(Messages, [Is].EqualTo({"Login cannot be empty!"}))
-        Run(Sub() l.btnCancel.PerformClick(), No)
+        ' Shown as Sub Main shows it; whether it is still open is read half a second after No, and
+        ' then it is closed. Disposing stops its timeout.
+        Dim stillOpen As Boolean
+        Using shown As New frmLogin, later As New Timer With {.Interval = 500}
+            AddHandler later.Tick, Sub()
+                                       later.Stop()
+                                       stillOpen = shown.Visible
+                                       shown.Close()
+                                   End Sub
+            Run(Sub() shown.ShowDialog(), Answer(Of frmLogin)(Sub(d)
+                                                                 d.btnCancel.PerformClick()
+                                                                 later.Start()
+                                                             End Sub), No)
+        End Using
         Assert.That(Messages, [Is].EqualTo({"Do you wish to exit?"}))
-        Assert.That(l.DialogResult, [Is].EqualTo(DialogResult.None))
+        Assert.That(stillOpen, [Is].True, "No keeps the login window open")
     End Sub
 
     ''' <summary>Fills frmChangePassword for the signed-in user and presses OK; returns its message.</summary>
